@@ -1,0 +1,1 @@
+"C:\Program Files (x86)\FileZilla Server\FileZilla Server.exe" /reload-config

@@ -1,0 +1,1 @@
+"C:\Program Files\FileZilla Server\FileZilla Server.exe" /reload-config

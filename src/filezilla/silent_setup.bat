@@ -1,0 +1,1 @@
+"%~dp0FileZilla_Server_setup.exe" /S

@@ -55,6 +55,7 @@ Class Form1
 
         ' 64bit 파일 존재확인
         If My.Computer.FileSystem.DirectoryExists("C:\Program Files (x86)\FileZilla Server") Then
+            Dim target_port As Integer = combobox_port.Text
             ' XML파일 백업 및 삭제
             If My.Computer.FileSystem.FileExists("C:\Program Files (x86)\FileZilla Server\FileZilla Server.xml.old") Then
                 MsgBox("기존 백업 파일이 발견되었습니다. 자동삭제 후 진행합니다.")
@@ -80,8 +81,8 @@ Class Form1
             ' XML파일 생성
             Dim filename As String = "C:\Program Files (x86)\FileZilla Server\FileZilla Server.xml"
             Dim fs As FileStream = File.Create(filename)
-            Dim target_id As String = textbox_id.Text
-            Dim target_port As Integer = combobox_port.Text
+            Dim target_pass As String = make_ftp_password()
+            Dim target_id As String = Security.SecurityElement.Escape(textbox_id.Text)
             Dim target_folder_int As String = "c:\scan"
             If radiobutton_ftp_c.Checked = True Then
                 If My.Computer.FileSystem.DirectoryExists("c:\scan") Then
@@ -101,7 +102,7 @@ Class Form1
     "    <Groups />" & vbCrLf &
     "    <Users>" & vbCrLf &
     "        <User Name=""" & target_id & """>" & vbCrLf &
-    "            <Option Name=""Pass"" />" & vbCrLf &
+    "            <Option Name=""Pass"">" & ftp_password_hash(target_pass) & "</Option>" & vbCrLf &
     "            <Option Name=""Salt"">O2?O&amp;JcoCc&apos;h]9_pH.&gt;1[kry&gt;3,u1cncRpF7D][*0&gt;.&gt;:&gt;:1,S&quot;Sh4&apos;RdGgNrog&apos;</Option>" & vbCrLf &
     "            <Option Name=""Group"" />" & vbCrLf &
     "            <Option Name=""Bypass server userlimit"">0</Option>" & vbCrLf &
@@ -213,7 +214,7 @@ Class Form1
     "" & vbCrLf &
     "[HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\FirewallRules]" & vbCrLf &
     """{025A4697-C3FB-4408-A2F4-04DAD5BBBB22}""=""v2.26|Action=Allow|Active=TRUE|Dir=In|Protocol=6|LPort=" & target_port & "|Name=scan|""")
-            MsgBox("FTP 설정이 완료되었습니다. " + vbCrLf + "현재 PC의 IP는 " + TextBox_ipaddress.Text + " 이며, 호스트네임은 " + TextBox_hostname.Text + " 입니다. " + vbCrLf + "복합기 설정 시 필요하니 메모해 주세요.")
+            MsgBox("FTP 설정이 완료되었습니다. " + vbCrLf + "현재 PC의 IP는 " + TextBox_ipaddress.Text + " 이며, 호스트네임은 " + TextBox_hostname.Text + " 입니다. " + vbCrLf + "FTP 비밀번호는 " + target_pass + " 입니다. " + vbCrLf + "복합기 설정 시 필요하니 메모해 주세요.")
 
             Dim target_file As String = current_path + "\filezilla\config_reload.bat"
             Process.Start(target_file)
@@ -224,6 +225,7 @@ Class Form1
             '32bit 버전 설정파일 변경
             MsgBox("64bit Windows용 FileZilla Server를 찾을 수 없습니다. 32비트용 FileZilla Server를 확인 중입니다.")
             If My.Computer.FileSystem.DirectoryExists("C:\Program Files\FileZilla Server") Then
+                Dim target_port As Integer = combobox_port.Text
                 ' XML파일 백업 및 삭제
                 If My.Computer.FileSystem.FileExists("C:\Program Files\FileZilla Server\FileZilla Server.xml.old") Then
                     MsgBox("기존 백업 파일이 발견되었습니다. 자동삭제 후 진행합니다.")
@@ -249,8 +251,8 @@ Class Form1
                 ' XML파일 생성
                 Dim filename As String = "C:\Program Files\FileZilla Server\FileZilla Server.xml"
                 Dim fs As FileStream = File.Create(filename)
-                Dim target_id As String = textbox_id.Text
-                Dim target_port As Integer = combobox_port.Text
+                Dim target_pass As String = make_ftp_password()
+                Dim target_id As String = Security.SecurityElement.Escape(textbox_id.Text)
                 Dim target_folder_int As String = "c:\scan"
                 If radiobutton_ftp_c.Checked = True Then
                     If My.Computer.FileSystem.DirectoryExists("c:\scan") Then
@@ -270,7 +272,7 @@ Class Form1
         "    <Groups />" & vbCrLf &
         "    <Users>" & vbCrLf &
         "        <User Name=""" & target_id & """>" & vbCrLf &
-        "            <Option Name=""Pass"" />" & vbCrLf &
+        "            <Option Name=""Pass"">" & ftp_password_hash(target_pass) & "</Option>" & vbCrLf &
         "            <Option Name=""Salt"">O2?O&amp;JcoCc&apos;h]9_pH.&gt;1[kry&gt;3,u1cncRpF7D][*0&gt;.&gt;:&gt;:1,S&quot;Sh4&apos;RdGgNrog&apos;</Option>" & vbCrLf &
         "            <Option Name=""Group"" />" & vbCrLf &
         "            <Option Name=""Bypass server userlimit"">0</Option>" & vbCrLf &
@@ -382,7 +384,7 @@ Class Form1
         "" & vbCrLf &
         "[HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\FirewallRules]" & vbCrLf &
         """{025A4697-C3FB-4408-A2F4-04DAD5BBBB22}""=""v2.26|Action=Allow|Active=TRUE|Dir=In|Protocol=6|LPort=" & target_port & "|Name=scan|""")
-                MsgBox("FTP 설정이 완료되었습니다. " + vbCrLf + "현재 PC의 IP는 " + TextBox_ipaddress.Text + " 이며, 호스트네임은 " + TextBox_hostname.Text + " 입니다. " + vbCrLf + "복합기 설정 시 필요하니 메모해 주세요.")
+                MsgBox("FTP 설정이 완료되었습니다. " + vbCrLf + "현재 PC의 IP는 " + TextBox_ipaddress.Text + " 이며, 호스트네임은 " + TextBox_hostname.Text + " 입니다. " + vbCrLf + "FTP 비밀번호는 " + target_pass + " 입니다. " + vbCrLf + "복합기 설정 시 필요하니 메모해 주세요.")
 
                 Dim target_file As String = current_path + "\filezilla\config_reload32.bat"
                 Process.Start(target_file)
@@ -402,6 +404,25 @@ Class Form1
             Process.Start("C:\Program Files\FileZilla Server\FileZilla Server.reg")
         End If
     End Sub
+
+    ' FTP 계정 비밀번호 (복합기 설정 시 입력): 무작위 10자리
+    Private Function make_ftp_password() As String
+        Dim letters As String = "abcdefghijkmnpqrstuvwxyz23456789"
+        Dim random_bytes(9) As Byte
+        Security.Cryptography.RandomNumberGenerator.Create().GetBytes(random_bytes)
+        Dim password As String = ""
+        For Each random_byte As Byte In random_bytes
+            password &= letters(random_byte Mod letters.Length)
+        Next
+        Return password
+    End Function
+
+    ' XML파일의 Pass 값: 비밀번호 + Salt의 SHA512
+    Private Function ftp_password_hash(password As String) As String
+        Dim salt As String = "O2?O&JcoCc'h]9_pH.>1[kry>3,u1cncRpF7D][*0>.>:>:1,S""Sh4'RdGgNrog'"
+        Dim hash As Byte() = Security.Cryptography.SHA512.Create().ComputeHash(Encoding.UTF8.GetBytes(password & salt))
+        Return BitConverter.ToString(hash).Replace("-", "")
+    End Function
 
     Private Sub LinkLabel_fzmanual_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel_fzmanual.LinkClicked
         Dim target_file As String = current_path + "\manual\filezilla_manual.pdf"

@@ -1,4 +1,7 @@
 Imports System.IO
+Imports System.Security.Cryptography
+Imports System.Text
+Imports System.Text.RegularExpressions
 Imports Xunit
 
 Public Class FtpSetupTests
@@ -25,6 +28,10 @@ Public Class FtpSetupTests
         Assert.Equal(1, messages.Count)
         Assert.Contains(form.TextBox_ipaddress.Text, messages(0))
         Assert.Contains(form.TextBox_hostname.Text, messages(0))
+        Dim password As String = Regex.Match(messages(0), "FTP 비밀번호는 (\S+) 입니다").Groups(1).Value
+        Dim salted As Byte() = Encoding.UTF8.GetBytes(password & config...<Option>.Single(Function(o) o.@Name = "Salt").Value)
+        Assert.NotEmpty(password)
+        Assert.Equal(BitConverter.ToString(SHA512.Create().ComputeHash(salted)).Replace("-", ""), config...<Option>.Single(Function(o) o.@Name = "Pass").Value)
         Assert.True(form.button_ftpreg.Enabled)
     End Sub
 
@@ -48,6 +55,7 @@ Public Class FtpSetupTests
 
         Assert.StartsWith("64bit Windows용 FileZilla Server를 찾을 수 없습니다.", messages(0))
         Assert.Equal("c:\scan", XDocument.Load(Folder32 & "FileZilla Server.xml")...<Permission>.@Dir)
+        Assert.NotEmpty(XDocument.Load(Folder32 & "FileZilla Server.xml")...<Option>.Single(Function(o) o.@Name = "Pass").Value)
         Assert.True(Directory.Exists("c:\scan"))
         Assert.Contains("|LPort=21|", File.ReadAllText(Folder32 & "FileZilla Server.reg"))
         Assert.False(File.Exists(Folder64 & "FileZilla Server.xml"))

@@ -27,8 +27,8 @@ Class Form1
 
 
         Dim identity As WindowsIdentity = WindowsIdentity.GetCurrent()
-        Dim pricipal As New WindowsPrincipal(identity)
-        Dim isAdmin As Boolean = pricipal.IsInRole(WindowsBuiltInRole.Administrator)
+        Dim principal As New WindowsPrincipal(identity)
+        Dim isAdmin As Boolean = principal.IsInRole(WindowsBuiltInRole.Administrator)
         If isAdmin = False Then
             MsgBox("일반 사용자 계정으로 로그인 중입니다. 일부 기능이 정상 동작하지 않을 수 있습니다. 실행 파일에 오른쪽 클릭 후 관리자 권한으로 실행해 주세요")
         End If

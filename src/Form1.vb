@@ -83,19 +83,19 @@ Class Form1
             Dim fs As FileStream = File.Create(filename)
             Dim target_pass As String = make_ftp_password()
             Dim target_id As String = Security.SecurityElement.Escape(textbox_id.Text)
-            Dim target_folder_int As String = "c:\scan"
+            Dim target_folder As String = "c:\scan"
             If radiobutton_ftp_c.Checked = True Then
                 If My.Computer.FileSystem.DirectoryExists("c:\scan") Then
                 Else
                     My.Computer.FileSystem.CreateDirectory("c:\scan")
                 End If
-                target_folder_int = "c:\scan"
+                target_folder = "c:\scan"
             Else
                 If My.Computer.FileSystem.DirectoryExists("d:\scan") Then
                 Else
                     My.Computer.FileSystem.CreateDirectory("d:\scan")
                 End If
-                target_folder_int = "d:\scan"
+                target_folder = "d:\scan"
             End If
 
             Dim xml_input As Byte() = New UTF8Encoding(True).GetBytes("<FileZillaServer>" & vbCrLf &
@@ -116,7 +116,7 @@ Class Form1
     "                <Allowed />" & vbCrLf &
     "            </IpFilter>" & vbCrLf &
     "            <Permissions>" & vbCrLf &
-    "                <Permission Dir=""" & target_folder_int & """>" & vbCrLf &
+    "                <Permission Dir=""" & target_folder & """>" & vbCrLf &
     "                    <Option Name=""FileRead"">1</Option>" & vbCrLf &
     "                    <Option Name=""FileWrite"">1</Option>" & vbCrLf &
     "                    <Option Name=""FileDelete"">1</Option>" & vbCrLf &
@@ -253,19 +253,19 @@ Class Form1
                 Dim fs As FileStream = File.Create(filename)
                 Dim target_pass As String = make_ftp_password()
                 Dim target_id As String = Security.SecurityElement.Escape(textbox_id.Text)
-                Dim target_folder_int As String = "c:\scan"
+                Dim target_folder As String = "c:\scan"
                 If radiobutton_ftp_c.Checked = True Then
                     If My.Computer.FileSystem.DirectoryExists("c:\scan") Then
                     Else
                         My.Computer.FileSystem.CreateDirectory("c:\scan")
                     End If
-                    target_folder_int = "c:\scan"
+                    target_folder = "c:\scan"
                 Else
                     If My.Computer.FileSystem.DirectoryExists("d:\scan") Then
                     Else
                         My.Computer.FileSystem.CreateDirectory("d:\scan")
                     End If
-                    target_folder_int = "d:\scan"
+                    target_folder = "d:\scan"
                 End If
 
                 Dim xml_input As Byte() = New UTF8Encoding(True).GetBytes("<FileZillaServer>" & vbCrLf &
@@ -286,7 +286,7 @@ Class Form1
         "                <Allowed />" & vbCrLf &
         "            </IpFilter>" & vbCrLf &
         "            <Permissions>" & vbCrLf &
-        "                <Permission Dir=""" & target_folder_int & """>" & vbCrLf &
+        "                <Permission Dir=""" & target_folder & """>" & vbCrLf &
         "                    <Option Name=""FileRead"">1</Option>" & vbCrLf &
         "                    <Option Name=""FileWrite"">1</Option>" & vbCrLf &
         "                    <Option Name=""FileDelete"">1</Option>" & vbCrLf &
